@@ -42,7 +42,6 @@ Public Module VorgangRepository
     ''' Eigenschaften.
     ''' </summary>
     Public Function ListVorgang(context As IntraSellContext) As IQueryable(Of Vorgang)
-        Dim uba = From p In context.Vorgaenge.Include("Mitarbeiter").Include("Kunde").Include("Positionen").Include("Positionen.Artikel").Include("Positionen.Artikel.Kategorie")
-        Return uba
+        Return From p In context.Vorgaenge.Include("Mitarbeiter").Include("Kunde").Include("Positionen").Include("Positionen.Artikel").Include("Positionen.Artikel.Kategorie")
     End Function
 End Module
