@@ -32,9 +32,7 @@ Public Module VorgangRepository
     Public Function LadeVorgangDokumente(context As IntraSellContext, typ As String, nummer As Integer) As IEnumerable(Of Dokumente)
         ' AsEnumerable loads every Dokumente row and filters in memory, and the query runs again
         ' on each enumeration. Rows match on a key such as typ "A" with nummer 12 giving "A-12".
-        Dim k = (From p In context.Dokumente.AsEnumerable Where p.TabelleName = "buchVorgang" AndAlso p.FilterString = $"{typ}-{nummer}" Select p)
-
-        Return k
+        Return From p In context.Dokumente.AsEnumerable Where p.TabelleName = "buchVorgang" AndAlso p.FilterString = $"{typ}-{nummer}" Select p
     End Function
 
     ''' <summary>
